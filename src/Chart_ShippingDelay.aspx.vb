@@ -15,7 +15,7 @@ Public Class Chart_ShippingDelay
 	Private Sub Page_Load(ByVal sender As Object, ByVal e As EventArgs)
 		' The year to be shown has to be passed in the Request Querystring
 		year = Request.QueryString("Year")
-		If year = Nothing OrElse year.Length = 0 Then
+		If year = Nothing OrElse year.Length = 0 OrElse Not Integer.TryParse(year, Nothing) Then
 			year = "1996"
 		End If
 	End Sub

@@ -9,8 +9,9 @@ Public Class PageTests
 	End Sub
 
 	<Fact>
-	Public Sub EmptyYearIs1996()
+	Public Sub EmptyOrBadYearIs1996()
 		Assert.Contains("caption='1996 - Average delay", GetPage("?Year="))
+		Assert.Contains("caption='1996 - Average delay", GetPage("?Year=abc"))
 	End Sub
 
 	<Fact>
